@@ -128,10 +128,10 @@ Public Class Form1
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' This path must match the one built in the Created and Renamed handlers. The file name is
-        ' Today converted with the current culture's date format, so there is one log file per
-        ' day.
-        If IO.File.Exists(Application.StartupPath & "\log\" & Today & ".txt") = True Then
-            System.Diagnostics.Process.Start(Application.StartupPath & "\log\" & Today & ".txt")
+        ' Today in the fixed form yyyy-M-d, which holds no slash in any culture, so there is one
+        ' log file per day.
+        If IO.File.Exists(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt") = True Then
+            System.Diagnostics.Process.Start(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt")
         Else
             ' Style 64 + 0 shows an OK button with an information icon.
             MsgBox("今天暂无日志,服务器运行稳定!", 64 + 0, "提示")
@@ -151,7 +151,7 @@ Public Class Form1
                     ' the log write throws, the file is not deleted, while a failed delete still
                     ' leaves its log entry. FileMode.Append creates the day's file but not the log
                     ' folder.
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     ' Chr(9) separates the timestamp from the path, giving one tab-separated line
                     ' per deletion.
@@ -174,7 +174,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -192,7 +192,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -209,7 +209,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -225,7 +225,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -241,7 +241,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -257,7 +257,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -317,7 +317,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -333,7 +333,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -349,7 +349,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -365,7 +365,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -381,7 +381,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -397,7 +397,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
@@ -420,7 +420,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
-                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Today & ".txt", System.IO.FileMode.Append)
+                    Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
                     sw.Close()
