@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Answers the next message box with a given result, as a user would. Its timer keeps ticking
-''' inside the message box's own loop, where Mono lists the box in Application.OpenForms.
+''' inside the message box's own loop, where Mono lists the box in Application.OpenForms and keeps
+''' its text in the field msgbox_text.
 ''' </summary>
 Friend Class MessageBoxAnswer
     Private WithEvents timer As New Windows.Forms.Timer With {.Interval = 100}
