@@ -14,8 +14,9 @@ Module BannerServer
             Using client = listener.AcceptTcpClient(), stream = client.GetStream()
                 Try
                     Dim reader As New StreamReader(stream)
-                    ' The request line: GET <address or path> HTTP/1.1. The headers after it are not needed.
-                    ' A connection that sends none, such as start.sh's check that the port is open, gets no answer.
+                    ' The request line: GET <address or path> HTTP/1.1. The headers after it are not
+                    ' needed. A connection that sends none, such as start.sh's check that the port is
+                    ' open, gets no answer.
                     Dim request = reader.ReadLine()
                     If request Is Nothing Then Continue Do
                     Dim target = request.Split(" "c)(1)

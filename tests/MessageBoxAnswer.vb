@@ -6,7 +6,6 @@
 Friend Class MessageBoxAnswer
     Private WithEvents timer As New Windows.Forms.Timer With {.Interval = 100}
     Private ReadOnly result As DialogResult
-    Public Caption As String
     Public Message As String
 
     Public Sub New(result As DialogResult)
@@ -21,7 +20,6 @@ Friend Class MessageBoxAnswer
         Next
         If box Is Nothing Then Return
         timer.Stop()
-        Caption = box.Text
         Message = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
         box.DialogResult = result
     End Sub

@@ -120,13 +120,13 @@ Public Class MonitorTests
         Return Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt"
     End Function
 
-    Private Function ClickButton1(result As DialogResult) As MessageBoxAnswer
+    Private Sub ClickButton1(result As DialogResult)
         Dim answer As New MessageBoxAnswer(result)
         Raise(f.Button1, "OnClick", EventArgs.Empty)
-        Return answer
-    End Function
+    End Sub
 
-    ' Raises a control's or watcher's event as a click or the file system would, through the handlers that Form1 joined to it.
+    ' Raises a control's or watcher's event as a click or the file system would, through the
+    ' handlers that Form1 joined to it.
     Friend Shared Sub Raise(source As Object, onEvent As String, e As EventArgs)
         source.GetType().GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(source, {e})
     End Sub
