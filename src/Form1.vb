@@ -149,8 +149,9 @@ Public Class Form1
                 If chk3.Checked = True Then
                     ' Logging and deletion share one Try, and the log line is written first. If
                     ' the log write throws, the file is not deleted, while a failed delete still
-                    ' leaves its log entry. FileMode.Append creates the day's file but not the log
-                    ' folder.
+                    ' leaves its log entry. The log folder is made again if it is missing, and
+                    ' FileMode.Append creates the day's file.
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     ' Chr(9) separates the timestamp from the path, giving one tab-separated line
@@ -174,6 +175,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -192,6 +194,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -209,6 +212,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -225,6 +229,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -241,6 +246,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -257,6 +263,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -317,6 +324,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -333,6 +341,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -349,6 +358,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -365,6 +375,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -381,6 +392,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -397,6 +409,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
@@ -420,6 +433,7 @@ Public Class Form1
         If chk2.Checked = True Then
             Try
                 If chk3.Checked = True Then
+                    IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
                     sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
