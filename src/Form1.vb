@@ -70,6 +70,7 @@ Public Class Form1
             MsgBox("网络连接出错，请重新打开再试！", 64, "提示")
             Me.Close()
             Application.Exit()
+            Exit Sub
         End Try
         '域名解析'
         Dim rootIP As System.Net.IPAddress() = System.Net.Dns.GetHostByName(System.Net.Dns.GetHostName()).AddressList
