@@ -65,6 +65,7 @@ Public Class Form1
             If dsupdate.Tables(0).Rows.Count > 0 Then
                 MsgBox("服务器杀马工具已有新版本发布，可登录《星辰网络 www.vendor.example 》下载使用！", 64, "提示")
             End If
+            sqlConn.Close()
         Catch exp As Exception
             ' Any failure while opening the connection or running the queries above ends up here.
             MsgBox("网络连接出错，请重新打开再试！", 64, "提示")
