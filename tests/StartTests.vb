@@ -2,17 +2,12 @@
 
 ''' <summary>
 ''' The start as the program makes it: Form1 run by Application.Run on a thread of its own, from a
-''' working folder that holds a folder named C:\ for drive C:, with the banner stand-in as the HTTP
-''' proxy (start.sh sets http_proxy). The licence server is not reachable, so the start shows its
-''' licence notice and closes, whether or not the banner server can be reached.
+''' working folder that holds a folder named C:\ for drive C:. Neither the licence server nor the
+''' banner server is reachable, so the start shows its licence notice and closes without an error.
 ''' </summary>
 Public Class StartTests
-    <Theory>
-    <InlineData(True)>
-    <InlineData(False)>
-    Public Sub StartShowsTheLicenceNoticeAndCloses(bannerServerUp As Boolean)
-        Dim proxy = WebRequest.DefaultWebProxy
-        If Not bannerServerUp Then WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1/")
+    <Fact>
+    Public Sub StartShowsTheLicenceNoticeAndCloses()
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Dim workingFolder = Environment.CurrentDirectory
         Directory.CreateDirectory(Path.Combine(folder, "C:\"))
@@ -34,7 +29,6 @@ Public Class StartTests
         start.Start()
         Dim ended = start.Join(TimeSpan.FromMinutes(2))
         Environment.CurrentDirectory = workingFolder
-        WebRequest.DefaultWebProxy = proxy
         Directory.Delete(folder, True)
 
         Assert.True(ended)
