@@ -63,7 +63,7 @@ Public Class Form1
             sqldataadapterupdate.Fill(dsupdate)
             ' This check only informs the user; startup continues either way.
             If dsupdate.Tables(0).Rows.Count > 0 Then
-                MsgBox("服务器杀马工具已有新版本发布，可登录《星辰网络 www.vendor.example 》下载使用！", 64, "提示")
+                MsgBox("服务器杀马工具已有新版本发布，可登录《星辰网络 www.vendor.example 》下载使用！", MsgBoxStyle.Information, "提示")
             End If
             sqlConn.Close()
         Catch exp As Exception
@@ -135,8 +135,7 @@ Public Class Form1
         If IO.File.Exists(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt") = True Then
             System.Diagnostics.Process.Start(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt")
         Else
-            ' Style 64 + 0 shows an OK button with an information icon.
-            MsgBox("今天暂无日志,服务器运行稳定!", 64 + 0, "提示")
+            MsgBox("今天暂无日志,服务器运行稳定!", MsgBoxStyle.Information, "提示")
         End If
     End Sub
 
@@ -283,11 +282,10 @@ Public Class Form1
         ' The button caption doubles as the on/off state. This literal must stay identical to the
         ' designer text and to the caption set when stopping.
         If Button1.Text = "启动软件监控功能" Then
-            ' Style 4 + 48 shows Yes/No buttons with a warning icon, and only Yes starts the
-            ' watchers.
+            ' Only Yes starts the watchers.
             Dim s As MsgBoxResult = MsgBox("启动软件会强行删除新写入的exe类文件或更改这类文件的权限，因此，请您在操作系统正常情况下启用本软件，" _
                                              & Chr(10) & "同时关闭系统自动装补丁或自动升级软件的程序，请您确认后再选择，另外本版本须在运行状态下才会工作，" _
-                                             & Chr(10) & "关闭软件后监控无效。", 4 + 48, "提示")
+                                             & Chr(10) & "关闭软件后监控无效。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "提示")
             If s = MsgBoxResult.Yes Then
                 Button1.Text = "停止软件"
                 File1.EnableRaisingEvents = True
