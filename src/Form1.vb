@@ -155,16 +155,16 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    ' Chr(9) separates the timestamp from the path, giving one tab-separated line
+                    ' vbTab separates the timestamp from the path, giving one tab-separated line
                     ' per deletion.
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                ' Chr(13) separates entries in txtlog, and this text keeps growing for as long as
+                ' vbCr separates entries in txtlog, and this text keeps growing for as long as
                 ' the form is open.
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -179,12 +179,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -198,12 +198,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -216,12 +216,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -233,12 +233,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -250,12 +250,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -267,12 +267,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "新创建 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -284,8 +284,8 @@ Public Class Form1
         If Button1.Text = "启动软件监控功能" Then
             ' Only Yes starts the watchers.
             Dim s As MsgBoxResult = MsgBox("启动软件会强行删除新写入的exe类文件或更改这类文件的权限，因此，请您在操作系统正常情况下启用本软件，" _
-                                             & Chr(10) & "同时关闭系统自动装补丁或自动升级软件的程序，请您确认后再选择，另外本版本须在运行状态下才会工作，" _
-                                             & Chr(10) & "关闭软件后监控无效。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "提示")
+                                             & vbLf & "同时关闭系统自动装补丁或自动升级软件的程序，请您确认后再选择，另外本版本须在运行状态下才会工作，" _
+                                             & vbLf & "关闭软件后监控无效。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "提示")
             If s = MsgBoxResult.Yes Then
                 Button1.Text = "停止软件"
                 File1.EnableRaisingEvents = True
@@ -327,12 +327,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -344,12 +344,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -361,12 +361,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -378,12 +378,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -395,12 +395,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -412,12 +412,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
@@ -436,12 +436,12 @@ Public Class Form1
                     IO.Directory.CreateDirectory(Application.StartupPath & "\log")
                     Dim fs As New System.IO.FileStream(Application.StartupPath & "\log\" & Format(Today, "yyyy-M-d") & ".txt", System.IO.FileMode.Append)
                     Dim sw As New System.IO.StreamWriter(fs)
-                    sw.WriteLine(Now & Chr(9) & "删除" & e.FullPath)
+                    sw.WriteLine(Now & vbTab & "删除" & e.FullPath)
                     sw.Close()
                     fs.Close()
                 End If
                 IO.File.Delete(e.FullPath)
-                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & Chr(13)
+                txtlog.Text = txtlog.Text & "可疑文件 " & e.FullPath & "已被删除 " & vbCr
             Catch ex As Exception
             End Try
         End If
