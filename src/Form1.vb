@@ -283,10 +283,10 @@ Public Class Form1
         ' designer text and to the caption set when stopping.
         If Button1.Text = "启动软件监控功能" Then
             ' Only Yes starts the watchers.
-            Dim s As MsgBoxResult = MsgBox("启动软件会强行删除新写入的exe类文件或更改这类文件的权限，因此，请您在操作系统正常情况下启用本软件，" _
+            Dim answer As MsgBoxResult = MsgBox("启动软件会强行删除新写入的exe类文件或更改这类文件的权限，因此，请您在操作系统正常情况下启用本软件，" _
                                              & vbLf & "同时关闭系统自动装补丁或自动升级软件的程序，请您确认后再选择，另外本版本须在运行状态下才会工作，" _
                                              & vbLf & "关闭软件后监控无效。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "提示")
-            If s = MsgBoxResult.Yes Then
+            If answer = MsgBoxResult.Yes Then
                 Button1.Text = "停止软件"
                 File1.EnableRaisingEvents = True
                 File2.EnableRaisingEvents = True
