@@ -5,7 +5,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 display=()
-[ -n "${DISPLAY:-}" ] || display=(xvfb-run -a -s "-screen 0 1024x768x24")
+[ -n "${DISPLAY:-}" ] || display=(xvfb-run -a -s "-screen 0 1024x768x24 -noreset")
 if [ "${1:-}" = test ]; then
   dotnet build tests -c Release -nologo -v q
   "${display[@]}" dotnet test tests -c Release --no-build
